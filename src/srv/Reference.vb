@@ -646,6 +646,30 @@ Namespace srv
         End Property
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub cerrarSessionCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub getArticulosCompletedEventHandler(ByVal sender As Object, ByVal e As getArticulosCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub getIdiomasCompletedEventHandler(ByVal sender As Object, ByVal e As getIdiomasCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub getParamConfigCompletedEventHandler(ByVal sender As Object, ByVal e As getParamConfigCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub getParamsConfigCompletedEventHandler(ByVal sender As Object, ByVal e As getParamsConfigCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub getTarifasCompletedEventHandler(ByVal sender As Object, ByVal e As getTarifasCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub loginCompletedEventHandler(ByVal sender As Object, ByVal e As loginCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub vendeArticuloCompletedEventHandler(ByVal sender As Object, ByVal e As vendeArticuloCompletedEventArgs)
+    
     ''' <summary>
     ''' Completion arguments for getArticulosAsync. The classes below follow the same pattern for
     ''' their operations.
