@@ -140,12 +140,9 @@ Public Class ServidorWifi
 
     ''' <summary>A SOAP-ENC:Array of structs of the client's type, each item holding its fields.</summary>
     Private Shared Function Lista(nombre As String, tipo As String, items As IEnumerable(Of String)) As String
-        Dim contenido As New StringBuilder()
-        For Each campos As String In items
-            contenido.Append(Campo("item", "tns:" & tipo, campos, False))
-        Next
-        Return "<" & nombre & " xsi:type=""SOAP-ENC:Array"" SOAP-ENC:arrayType=""tns:" & tipo & "[" & items.Count() & "]"">" &
-            contenido.ToString() & "</" & nombre & ">"
+        Dim elementos As List(Of String) = items.Select(Function(campos) Campo("item", "tns:" & tipo, campos, False)).ToList()
+        Return "<" & nombre & " xsi:type=""SOAP-ENC:Array"" SOAP-ENC:arrayType=""tns:" & tipo & "[" & elementos.Count & "]"">" &
+            String.Concat(elementos) & "</" & nombre & ">"
     End Function
 
 End Class
