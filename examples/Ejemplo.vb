@@ -46,7 +46,7 @@ Module Ejemplo
 
             Dim vendido As srv.WSWifiArticulo = articulos.First(Function(a) a.codigo = CInt(args(4)))
             Dim venta As srv.WSWifiVenta = servicio.vendeArticulo(config.Sesion, vendido.codigo, Precio(vendido, config), firma, args(5), CInt(args(6)), args(7))
-            Console.WriteLine("Código de acceso: {0}", venta.CodigoAccesoWifi)
+            Console.WriteLine("Código de acceso: {0}", venta.codigoAccesoWifi)
             Console.WriteLine("Ticket: {0}", venta.idTicket)
             servicio.cerrarSession(config.Sesion)
         Catch ex As Exception

@@ -125,7 +125,7 @@ Public Class ServidorWifi
                 ventas.Add(String.Join(";", p("articulo"), p("precio"), p("email"), p("num_hab"), p("nombre"), codigoAcceso))
                 Console.WriteLine("Venta {0}: {1}", ventas.Count, ventas(ventas.Count - 1))
                 Return Respuesta(operacion, Campo("vendeArticuloReturn", "tns:WSWifiVenta",
-                    Campo("CodigoAccesoWifi", "xsd:string", codigoAcceso) & Campo("idTicket", "xsd:int", ventas.Count.ToString(CultureInfo.InvariantCulture)), False))
+                    Campo("codigoAccesoWifi", "xsd:string", codigoAcceso) & Campo("idTicket", "xsd:int", ventas.Count.ToString(CultureInfo.InvariantCulture)), False))
         End Select
         Throw New Exception("Operación desconocida: " & operacion)
     End Function

@@ -87,8 +87,8 @@ Public Class WifiServiceTests
         Dim idSession As String = Sesion()
         Dim primera As srv.WSWifiVenta = cliente.vendeArticulo(idSession, 10, 2.5F, "firma", "ana@example.com", 101, "Ana")
         Dim segunda As srv.WSWifiVenta = cliente.vendeArticulo(idSession, 20, 9.5F, "firma", "luis@example.com", 102, "Luis")
-        Assert.False(String.IsNullOrEmpty(primera.CodigoAccesoWifi))
-        Assert.NotEqual(primera.CodigoAccesoWifi, segunda.CodigoAccesoWifi)
+        Assert.False(String.IsNullOrEmpty(primera.codigoAccesoWifi))
+        Assert.NotEqual(primera.codigoAccesoWifi, segunda.codigoAccesoWifi)
         Assert.Equal(1, primera.idTicket)
         Assert.Equal(2, segunda.idTicket)
     End Sub

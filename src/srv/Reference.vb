@@ -504,7 +504,7 @@ Namespace srv
         ''' names are case-sensitive. Renaming this member or changing its case would stop the value
         ''' from being read.
         ''' </summary>
-        Public Property CodigoAccesoWifi() As String
+        Public Property codigoAccesoWifi() As String
             Get
                 Return Me.codigoAccesoWifiField
             End Get
